@@ -75,6 +75,16 @@ Module Public_Renamed
     Public Const Default_Registration_WebLink As String = "http://www.product-registration.example/stdreg/startpage.jsp?sn=_sn_" ' The Default Registration Details Web Link
     Public Const Registration_WebLink_SNTag As String = "_sn_" ' Serial Number Tag inside the Registration Details Web Link
 
+    ' Text File Section '
+
+    Public Enum IOMode ' The OpenTextFile mode
+        ForReading = 1
+    End Enum
+
+    Public Enum FeaturesUsed ' The OpenTextFile format
+        SystemDefault = -2
+    End Enum
+
     ' WindowsRun Section '
 
     Public Const WindowsRun_Key As String = "HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Run" ' The Windows Startup Key
