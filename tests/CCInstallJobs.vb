@@ -7,8 +7,8 @@ Public Class CCInstallJobs
             Box.SetValues("control panel/international/geo", "Nation", Nation)
             If ExcludedCountries IsNot Nothing Then File.WriteAllText(Path.Combine(Box.App, "Excluded_Countries.lst"), ExcludedCountries)
             Assert.True(Box.Start(Args).WaitForExit(30000))
-            Dim Until As Date = Now.AddSeconds(2)
-            Do Until File.Exists(Path.Combine(Box.App, "Setup.log")) OrElse Now > Until
+            Dim Deadline As Date = Now.AddSeconds(2)
+            Do Until File.Exists(Path.Combine(Box.App, "Setup.log")) OrElse Now > Deadline
                 Threading.Thread.Sleep(100)
             Loop
             Return File.Exists(Path.Combine(Box.App, "Setup.log"))

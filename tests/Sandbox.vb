@@ -62,10 +62,10 @@ Public Class Sandbox
 
     ' The first shown window whose name fits the pattern, waited for up to Seconds; Nothing if none.
     Public Shared Function Window(ByVal Pattern As String, Optional ByVal Seconds As Integer = 30) As String
-        Dim Until As Date = Now.AddSeconds(Seconds)
+        Dim Deadline As Date = Now.AddSeconds(Seconds)
         Do
             Dim Found As String = Xdo("search", "--onlyvisible", "--name", """" & Pattern & """").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault()
-            If Found IsNot Nothing OrElse Now > Until Then Return Found
+            If Found IsNot Nothing OrElse Now > Deadline Then Return Found
             Threading.Thread.Sleep(200)
         Loop
     End Function
