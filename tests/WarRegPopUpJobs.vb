@@ -80,6 +80,7 @@ Public Class WarRegPopUpJobs
         Threading.Thread.Sleep(1000)
         Assert.NotNull(Sandbox.Window(Title, 1))
         Sandbox.Click(Window, 300, 340)
+        Assert.True(Program.WaitForExit(30000))
         Assert.Contains("xdg-open: http://reg.example/?SN=" & Serial & "&a=1" & vbLf, Program.StandardOutput.ReadToEnd())
     End Sub
 
@@ -88,8 +89,8 @@ Public Class WarRegPopUpJobs
         Dim Program As Process = Box.Start()
         Dim Window As String = Sandbox.Window(Title)
         Sandbox.Click(Window, 120, 340)
-        Threading.Thread.Sleep(1000)
         Sandbox.Click(Window, 300, 340)
+        Assert.True(Program.WaitForExit(30000))
         Assert.Contains("xdg-open: http://www.registration.example/stdreg/startpage.jsp?sn=" & vbLf, Program.StandardOutput.ReadToEnd())
     End Sub
 
