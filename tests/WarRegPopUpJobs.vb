@@ -47,8 +47,8 @@ Public Class WarRegPopUpJobs
 
     <Fact>
     Public Sub W2_LanguageFallsBackToTheIdLessItsLastLetterThenToDefLang()
-        Beside("Lang_DefLang.lcz", "Default" & vbLf)
-        Beside("Lang_EN_.lcz", "English" & vbLf)
+        Beside("Lang_DefLang.lcz", "Default" & StrDup(7, vbLf))
+        Beside("Lang_EN_.lcz", "English" & StrDup(7, vbLf))
         Box.Start()
         Assert.NotNull(Sandbox.Window("^English - V1"))
         Box.KillAll()

@@ -42,6 +42,7 @@ Private Sub MainForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As
             ' Lines are joined with no separator, so only the underscore wrapping keeps entries
             ' apart. Lines past this count are ignored.
             For nRecord = 1 To FilteredCountries_Rows
+                If oFile.AtEndOfStream Then Exit For
                 FilteredCountries_List = FilteredCountries_List & oFile.Readline
             Next nRecord
 
