@@ -1,6 +1,6 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-Public Class WarRegPopUpJobs
+Public Class WarRegPopUpTests
     Implements IDisposable
 
     Private Const Settings As String = "software/vb and vba program settings/warregpopup/v1.0.0.0"
@@ -28,7 +28,7 @@ Public Class WarRegPopUpJobs
     End Sub
 
     <Fact>
-    Public Sub W1_FirstRunShowsTheWindowAsRun1()
+    Public Sub FirstRunShowsTheWindowAsRun1()
         Dim Program As Process = Box.Start()
         Dim Window As String = Sandbox.Window(Title)
         Assert.NotNull(Window)
@@ -38,7 +38,7 @@ Public Class WarRegPopUpJobs
     End Sub
 
     <Fact>
-    Public Sub W2_LanguageFileTextsTheWindow()
+    Public Sub LanguageFileTextsTheWindow()
         Beside("Lang_ENU.lcz", "Hello<_new_line_>ENU" & vbLf & "m1" & vbLf & "m2" & vbLf & "Sign up" & vbLf & "Leave" & vbLf & "Again" & vbLf & "SN" & vbLf)
         Box.Start()
         Assert.NotNull(Sandbox.Window("^Hello[[:space:]]+ENU - V1\.0\.0\.0$"))
@@ -46,7 +46,7 @@ Public Class WarRegPopUpJobs
     End Sub
 
     <Fact>
-    Public Sub W2_LanguageFallsBackToTheIdLessItsLastLetterThenToDefLang()
+    Public Sub LanguageFallsBackToTheIdLessItsLastLetterThenToDefLang()
         Beside("Lang_DefLang.lcz", "Default" & StrDup(7, vbLf))
         Beside("Lang_EN_.lcz", "English" & StrDup(7, vbLf))
         Box.Start()
@@ -58,7 +58,7 @@ Public Class WarRegPopUpJobs
     End Sub
 
     <Fact>
-    Public Sub W3_OnlyA22CharacterSerialShowsTheSerialAndATallerWindow()
+    Public Sub OnlyA22CharacterSerialShowsTheSerialAndATallerWindow()
         File.WriteAllText(Path.Combine(Box.Root, "serial"), Serial & vbLf)
         Box.Start()
         Assert.Contains("HEIGHT=455", Sandbox.Xdo("getwindowgeometry", "--shell", Sandbox.Window(Title)))
@@ -71,7 +71,7 @@ Public Class WarRegPopUpJobs
     End Sub
 
     <Fact>
-    Public Sub W4_RegisterOpensTheLinkWithTheSerial()
+    Public Sub RegisterOpensTheLinkWithTheSerial()
         File.WriteAllText(Path.Combine(Box.Root, "serial"), Serial)
         Beside("Register.www", "http://reg.example/?SN=_Sn_&a=1" & vbLf & "http://second.example/" & vbLf)
         Dim Program As Process = Box.Start()
@@ -85,7 +85,7 @@ Public Class WarRegPopUpJobs
     End Sub
 
     <Fact>
-    Public Sub W4_WithoutRegisterWwwOrSerialTheBuiltInLinkLosesItsTag()
+    Public Sub WithoutRegisterWwwOrSerialTheBuiltInLinkLosesItsTag()
         Dim Program As Process = Box.Start()
         Dim Window As String = Sandbox.Window(Title)
         Sandbox.Click(Window, 120, 340)
@@ -95,7 +95,7 @@ Public Class WarRegPopUpJobs
     End Sub
 
     <Fact>
-    Public Sub W5_OptOutIdlesRun1AndDisablesRun2()
+    Public Sub OptOutIdlesRun1AndDisablesRun2()
         OptOut(Box.Start(), Sandbox.Window(Title))
         Assert.Equal("/idle", Status)
         Assert.Equal(Str(Now.Month), Box.Value(Settings, "PopUpDisabled_Month"))
@@ -112,7 +112,7 @@ Public Class WarRegPopUpJobs
     End Sub
 
     <Fact>
-    Public Sub W6_IdleShowsAgainThreeMonthsLaterAsRun2()
+    Public Sub IdleShowsAgainThreeMonthsLaterAsRun2()
         Idle(Now.AddMonths(-3))
         Dim Program As Process = Box.Start()
         Sandbox.Click(Sandbox.Window(Title), 300, 340)
@@ -121,7 +121,7 @@ Public Class WarRegPopUpJobs
     End Sub
 
     <Fact>
-    Public Sub W6_IdleBeforeThreeMonthsExits_NovemberWrapsIntoNextYear()
+    Public Sub IdleBeforeThreeMonthsExits_NovemberWrapsIntoNextYear()
         For Each Stamp As Date In {Now.AddMonths(-2), New Date(Now.Year, 11, 1)}
             Idle(Stamp)
             Assert.True(Box.Start().WaitForExit(30000))
@@ -130,7 +130,7 @@ Public Class WarRegPopUpJobs
     End Sub
 
     <Fact>
-    Public Sub W7_DisabledOrCompletedLogExitsAtOnce()
+    Public Sub DisabledOrCompletedLogExitsAtOnce()
         Box.SetValues(Settings, "PopUp_Status", "/disabled")
         Assert.True(Box.Start().WaitForExit(30000))
         Box.SetValues(Settings, "PopUp_Status", "/normal-run1")
@@ -140,7 +140,7 @@ Public Class WarRegPopUpJobs
     End Sub
 
     <Fact>
-    Public Sub W8_EnableRun1SetsRun1AndTheRunKey()
+    Public Sub EnableRun1SetsRun1AndTheRunKey()
         Box.SetValues(Settings, "PopUp_Status", "/disabled")
         Assert.True(Box.Start("/enable-run1").WaitForExit(30000))
         Assert.Equal("/normal-run1", Status)
@@ -148,7 +148,7 @@ Public Class WarRegPopUpJobs
     End Sub
 
     <Fact>
-    Public Sub W9_DiagShowsTheWindowWhenDisabledAndFiveMessagesOnTheHiddenLabel()
+    Public Sub DiagShowsTheWindowWhenDisabledAndFiveMessagesOnTheHiddenLabel()
         Box.SetValues(Settings, "PopUp_Status", "/disabled")
         Box.Start("/diag")
         Sandbox.Click(Sandbox.Window(Title), 5, 5)

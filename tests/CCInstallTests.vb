@@ -1,4 +1,4 @@
-Public Class CCInstallJobs
+Public Class CCInstallTests
 
     ' Runs CCInstall with the stand-in Setup.exe beside it and tells whether the installer started.
     Private Function Installs(ByVal Nation As String, ByVal ExcludedCountries As String, ByVal ParamArray Args() As String) As Boolean
@@ -16,12 +16,12 @@ Public Class CCInstallJobs
     End Function
 
     <Fact>
-    Public Sub C1_StartsSetupWhenTheCountryIsNotExcluded()
+    Public Sub StartsSetupWhenTheCountryIsNotExcluded()
         Assert.True(Installs("244", "_12_" & vbLf & "_112_" & vbLf))
     End Sub
 
     <Fact>
-    Public Sub C1_ExcludedCountryOrMissingListStartsNothing_OnlyWholeWrappedIdsInTheFirstFiveLinesCount()
+    Public Sub ExcludedCountryOrMissingListStartsNothing_OnlyWholeWrappedIdsInTheFirstFiveLinesCount()
         Assert.False(Installs("244", "_12_" & vbLf & "_244_" & vbLf))
         Assert.False(Installs("244", Nothing))
         Assert.True(Installs("12", "_112_" & vbLf))
@@ -29,7 +29,7 @@ Public Class CCInstallJobs
     End Sub
 
     <Fact>
-    Public Sub C2_NccStartsSetupWhateverTheList()
+    Public Sub NccStartsSetupWhateverTheList()
         Assert.True(Installs("244", "_244_" & vbLf, "/ncc"))
     End Sub
 
