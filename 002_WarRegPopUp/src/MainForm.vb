@@ -13,13 +13,13 @@ Friend Class MainForm
 
         FSO = CreateObject("Scripting.FileSystemObject")
 
-        Height = 425
+        Height = MainForm_SmallHeight
 
         App_ExeName = My.Application.Info.AssemblyName
 
         App_ExePath = My.Application.Info.DirectoryPath
 
-        App_FullPathName = My.Computer.FileSystem.CombinePath(App_ExePath, App_ExeName & ".exe")
+        App_FullPathName = My.Computer.FileSystem.CombinePath(App_ExePath, App_ExeName & App_ExeExtension)
 
         ' Settings are kept per file version, so a new build starts again at "/notpresent".
         SettingSection_SubKey = "V" & FileVersionInfo.GetVersionInfo(App_FullPathName).FileVersion
@@ -27,20 +27,20 @@ Friend Class MainForm
         DiagModeEnabled_Flag = False
 
         '' Breaking condition [!1, Makes any further execution pointless from now on.]
-        If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.CombinePath(App_ExePath, "Completed.log")) Then
+        If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.CombinePath(App_ExePath, PopUpCompletedLogFile_NamePath)) Then
             ' Completed.log only appears after a second opt-out, so the window never shows again
             ' once it exists.
-            SaveSetting(App_ExeName, SettingSection_SubKey, "PopUp_Status", "/disabled")
+            SaveSetting(App_ExeName, SettingSection_SubKey, SettingSection_PopUpStatus_Entry, ArgCMD_Disabled)
             End
             '' Breaking condition [!1, Makes any further execution pointless from now on.] (END)
         End If
 
-        ApplicationStatus = GetSetting(App_ExeName, SettingSection_SubKey, "PopUp_Status", "/notpresent")
+        ApplicationStatus = GetSetting(App_ExeName, SettingSection_SubKey, SettingSection_PopUpStatus_Entry, ArgCMD_StatusNotPresent)
 
         '' Acessing Registry and Verifying and setting 'Program Status'
-        If ApplicationStatus.Equals("/notpresent") Then
-            ApplicationStatus = "/normal-run1"
-            SaveSetting(App_ExeName, SettingSection_SubKey, "PopUp_Status", ApplicationStatus)
+        If ApplicationStatus.Equals(ArgCMD_StatusNotPresent) Then
+            ApplicationStatus = ArgCMD_NormalRun1
+            SaveSetting(App_ExeName, SettingSection_SubKey, SettingSection_PopUpStatus_Entry, ApplicationStatus)
         End If
 
         ' Only the first argument is read, compared without regard to case.
@@ -48,17 +48,17 @@ Friend Class MainForm
 
             Select Case My.Application.CommandLineArgs(0).Trim.ToUpper
 
-                Case "/enable-run1".ToUpper
+                Case ArgCMD_EnableRun1.ToUpper
 
                     '' Acessing Registry and Setting 'Program Status'
-                    SaveSetting(App_ExeName, SettingSection_SubKey, "PopUp_Status", "/normal-run1")
+                    SaveSetting(App_ExeName, SettingSection_SubKey, SettingSection_PopUpStatus_Entry, ArgCMD_NormalRun1)
 
                     '' Acessing Registry and Setting RUN key
-                    My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Run", App_ExeName, App_FullPathName)
+                    My.Computer.Registry.SetValue(WindowsRun_Key, App_ExeName, App_FullPathName)
 
                     End
 
-                Case "/diag".ToUpper
+                Case ArgCMD_Diag.ToUpper
 
                     DiagModeEnabled_Flag = True
 
@@ -70,18 +70,18 @@ Friend Class MainForm
 
         Select Case ApplicationStatus.ToUpper
 
-            Case "/disabled".ToUpper
+            Case ArgCMD_Disabled.ToUpper
 
                 ' Diag mode still shows the window even when reminders are disabled.
                 If Not DiagModeEnabled_Flag Then End
 
-            Case "/idle".ToUpper
+            Case ArgCMD_Idle.ToUpper
 
                 '' Acess Registry, Set Current Date and Compare Non-Volatile MonthYear Stamp with Current
-                Dim tDisabledYear As Integer = CInt(Val(GetSetting(App_ExeName, SettingSection_SubKey, "PopUpDisabled_Year", "")))
+                Dim tDisabledYear As Integer = CInt(Val(GetSetting(App_ExeName, SettingSection_SubKey, SettingSection_PopUpDisabledYear_Entry, "")))
                 ' Adds three months to the stored month. Missing values read as zero, so the year
                 ' check below always passes and the reminder is due.
-                Dim tDisabledMonth As Integer = CInt(Val(GetSetting(App_ExeName, SettingSection_SubKey, "PopUpDisabled_Month", "")) + 3)   '' Month + 3
+                Dim tDisabledMonth As Integer = CInt(Val(GetSetting(App_ExeName, SettingSection_SubKey, SettingSection_PopUpDisabledMonth_Entry, "")) + MonthDelay)
 
                 '' Adjust the Date
                 If tDisabledMonth > 12 Then
@@ -95,8 +95,8 @@ Friend Class MainForm
                 If ((Now.Year > tDisabledYear) Or ((Now.Year = tDisabledYear) And (Now.Month >= tDisabledMonth))) Then
 
                     '' Acessing Registry and Setting 'Program Status'
-                    ApplicationStatus = "/normal-run2"
-                    SaveSetting(App_ExeName, SettingSection_SubKey, "PopUp_Status", ApplicationStatus)
+                    ApplicationStatus = ArgCMD_NormalRun2
+                    SaveSetting(App_ExeName, SettingSection_SubKey, SettingSection_PopUpStatus_Entry, ApplicationStatus)
 
                 Else
 
@@ -107,21 +107,21 @@ Friend Class MainForm
 
         End Select
 
-        Language_ID = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Control Panel\International", "sLanguage", Nothing)
+        Language_ID = My.Computer.Registry.GetValue(WindowsLanguage_Key, WindowsLanguage_Entry, Nothing)
 
-        LangFILE = My.Computer.FileSystem.CombinePath(App_ExePath, "Lang_" & Language_ID & ".lcz")
+        LangFILE = My.Computer.FileSystem.CombinePath(App_ExePath, LanguageFile_NamePath & Language_ID & LanguageFile_Extension)
 
         If Not FSO.FileExists(LangFILE) Then
 
             ' Falls back to the ID with its last letter replaced by "_", e.g. "ENU" becomes
             ' "Lang_EN_.lcz".
-            LangFILE = My.Computer.FileSystem.CombinePath(App_ExePath, "Lang_" & Language_ID.Substring(0, Language_ID.Length - 1) & "_" & ".lcz")
+            LangFILE = My.Computer.FileSystem.CombinePath(App_ExePath, LanguageFile_NamePath & Language_ID.Substring(0, Language_ID.Length - 1) & Language_WildChar & LanguageFile_Extension)
 
             If Not FSO.FileExists(LangFILE) Then
 
-                Language_ID = "DefLang"
+                Language_ID = DefaultLanguage_ID
 
-                LangFILE = My.Computer.FileSystem.CombinePath(App_ExePath, "Lang_" & Language_ID & ".lcz")
+                LangFILE = My.Computer.FileSystem.CombinePath(App_ExePath, LanguageFile_NamePath & Language_ID & LanguageFile_Extension)
 
             End If
 
@@ -149,7 +149,7 @@ Friend Class MainForm
 
             ManagedIOStream.Close()
 
-            If Language_ID.StartsWith("AR") Or Language_ID.Equals("HEB") Then
+            If Language_ID.StartsWith(Arabic_ID_Ini) Or Language_ID.Equals(Hebrew_ID) Then
                 RightToLeft = System.Windows.Forms.RightToLeft.Yes
             End If
 
@@ -176,9 +176,9 @@ Friend Class MainForm
 
         ' Only a 22-character serial is shown. The taller window reveals the serial box placed
         ' near the bottom.
-        If SerialNumber.Length = 22 Then
+        If SerialNumber.Length = SNLenght Then
 
-            Height = 480
+            Height = MainForm_BigHeight
 
             SerialNumber_Edt.Text = SerialNumber
 
@@ -194,7 +194,7 @@ Friend Class MainForm
 
         End If
 
-        Dim LinkFILE As String = My.Computer.FileSystem.CombinePath(App_ExePath, "Register.www")
+        Dim LinkFILE As String = My.Computer.FileSystem.CombinePath(App_ExePath, RegistrationURLFile_NamePath)
 
         If FSO.FileExists(LinkFILE) Then
 
@@ -212,15 +212,15 @@ Friend Class MainForm
 
         ' The placeholder is matched without regard to case and is dropped when no valid serial
         ' was found.
-        If Registration_WebLink.ToUpper.Contains("_sn_".ToUpper) Then
+        If Registration_WebLink.ToUpper.Contains(Registration_WebLink_SNTag.ToUpper) Then
 
             If SNFound_Flag Then
 
-                Registration_WebLink = Replace(Registration_WebLink, "_sn_", SerialNumber, 1, -1, CompareMethod.Text)
+                Registration_WebLink = Replace(Registration_WebLink, Registration_WebLink_SNTag, SerialNumber, 1, -1, CompareMethod.Text)
 
             Else
 
-                Registration_WebLink = Replace(Registration_WebLink, "_sn_", "", 1, -1, CompareMethod.Text)
+                Registration_WebLink = Replace(Registration_WebLink, Registration_WebLink_SNTag, "", 1, -1, CompareMethod.Text)
 
             End If
 
@@ -254,18 +254,18 @@ Friend Class MainForm
 
             Select Case ApplicationStatus.ToUpper
 
-                Case "/normal-run1".ToUpper
+                Case ArgCMD_NormalRun1.ToUpper
 
                     SaveMonthYearStamp()
 
-                    SaveSetting(App_ExeName, SettingSection_SubKey, "PopUp_Status", "/idle")
+                    SaveSetting(App_ExeName, SettingSection_SubKey, SettingSection_PopUpStatus_Entry, ArgCMD_Idle)
 
-                Case "/normal-run2".ToUpper
+                Case ArgCMD_NormalRun2.ToUpper
 
-                    SaveSetting(App_ExeName, SettingSection_SubKey, "PopUp_Status", "/disabled")
+                    SaveSetting(App_ExeName, SettingSection_SubKey, SettingSection_PopUpStatus_Entry, ArgCMD_Disabled)
 
-                    If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.CombinePath(App_ExePath, "LogModel.log")) Then
-                        My.Computer.FileSystem.CopyFile(My.Computer.FileSystem.CombinePath(App_ExePath, "LogModel.log"), My.Computer.FileSystem.CombinePath(App_ExePath, "Completed.log"), True)
+                    If My.Computer.FileSystem.FileExists(My.Computer.FileSystem.CombinePath(App_ExePath, LogModelFile_NamePath)) Then
+                        My.Computer.FileSystem.CopyFile(My.Computer.FileSystem.CombinePath(App_ExePath, LogModelFile_NamePath), My.Computer.FileSystem.CombinePath(App_ExePath, PopUpCompletedLogFile_NamePath), True)
                     End If
 
             End Select

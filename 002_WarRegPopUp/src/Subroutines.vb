@@ -5,8 +5,8 @@ Module Subroutines
 
         ' Str puts a leading space before positive numbers, so the stored values look like " 5"
         ' and " 2024"; whatever reads them back must allow for that space.
-        SaveSetting(App_ExeName, SettingSection_SubKey, "PopUpDisabled_Month", Str(Now.Month()))
-        SaveSetting(App_ExeName, SettingSection_SubKey, "PopUpDisabled_Year", Str(Now.Year()))
+        SaveSetting(App_ExeName, SettingSection_SubKey, SettingSection_PopUpDisabledMonth_Entry, Str(Now.Month()))
+        SaveSetting(App_ExeName, SettingSection_SubKey, SettingSection_PopUpDisabledYear_Entry, Str(Now.Year()))
 
     End Sub
 
@@ -16,9 +16,9 @@ Module Subroutines
 
         ' A Nothing input contains no marker, so it goes to the Else branch, where Trim returns an
         ' empty string.
-        If (InStr(in_text, "<_new_line_>") <> 0) Then
+        If (InStr(in_text, NewLine_ID) <> 0) Then
             ' Trim removes only spaces, so line breaks made at either end of the text are kept.
-            Handle_NewLine_ID = Trim(in_text.Replace("<_new_line_>", Chr(13) + Chr(10)))
+            Handle_NewLine_ID = Trim(in_text.Replace(NewLine_ID, Chr(13) + Chr(10)))
         Else
             Handle_NewLine_ID = Trim(in_text)
         End If
