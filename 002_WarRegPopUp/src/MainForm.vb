@@ -176,7 +176,7 @@ Friend Class MainForm
 
         ' Only a 22-character serial is shown. The taller window reveals the serial box placed
         ' near the bottom.
-        If SerialNumber.Length = SNLenght Then
+        If SerialNumber.Length = SNLength Then
 
             Height = MainForm_BigHeight
 

@@ -95,7 +95,7 @@ Module Public_Renamed
     ''' <summary>
     ''' A serial number is expected to be exactly this many characters.
     ''' </summary>
-    Public Const SNLenght As Integer = 22 ' SN string length (22 characters)
+    Public Const SNLength As Integer = 22 ' SN string length (22 characters)
     Public SNFound_Flag As Boolean ' Sets or indicates whether the Serial Number was found
 
     ' Application Information Section '
