@@ -1,4 +1,4 @@
-Module Public_Renamed
+Module Globals
 
 	Public Const NoCountryCheck_ArgCmd As String = "/NCC"
 

@@ -1,10 +1,6 @@
 Option Strict Off
 Option Explicit On
-''' <summary>
-''' Public is a reserved word in Visual Basic, so the module cannot carry that name without
-''' brackets.
-''' </summary>
-Module Public_Renamed
+Module Globals
 
     ' Arguments Section '
 
