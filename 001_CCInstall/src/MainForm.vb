@@ -12,7 +12,7 @@ Private Sub MainForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As
 		Dim Fname As String
 		Dim oFSO As Object
 		Dim nRecord As Integer
-        Dim Launch_Flg As Object
+        Dim Launch_Flg As Boolean
 
 		oFSO = CreateObject("Scripting.FileSystemObject")
 
