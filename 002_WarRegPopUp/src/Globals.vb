@@ -10,8 +10,8 @@ Module Globals
     Public Const ArgCMD_NormalRun1 As String = "/normal-run1" ' NOTE: Its value is passed by instruction from the RegisterWizard (old version)
     Public Const ArgCMD_Idle As String = "/idle" ' NOTE: Its value is passed by instruction from the RegisterWizard (new version)
     Public Const ArgCMD_NormalRun2 As String = "/normal-run2" ' Informs the application that Internet Connection is present
-    Public Const ArgCMD_Disabled As String = "/disabled" ' NOTE: Not yet used
-    Public Const ArgCMD_EnableRun1 As String = "/enable-run1" ' NOTE: Not yet used (intended to re-enable temporarily the application after a temporary disabled time)
+    Public Const ArgCMD_Disabled As String = "/disabled" ' Stops the application from popping up
+    Public Const ArgCMD_EnableRun1 As String = "/enable-run1" ' Re-enables the application after a disabled time
 
     ' Diagnostic Mode Arguments  '
 
